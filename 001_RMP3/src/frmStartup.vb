@@ -3,7 +3,7 @@ Imports SJVars.clsShared
 
 Public Class frmStartup
     Private WithEvents RMP As RMP3lib.RMPLibrary.clsComponent
-    Private WithEvents Updater As Spacejock.frmUpdater
+    Private WithEvents Updater As Lorbeto.frmUpdater
     Private Const ProgName As String = "RMP3"
     Private RunOnExit As String
 
@@ -13,7 +13,7 @@ Public Class frmStartup
     ''' </summary>
     Private Sub frmStartup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim SettingsParent As String
-        Dim cFolders As New Spacejock.clsFindSettingsFolder(cLog)
+        Dim cFolders As New Lorbeto.clsFindSettingsFolder(cLog)
 
         'this returns the settings folder to the parent folder of rmp3
         SettingsParent = cFolders.FindSettingsFolder("Rmp.ini", False)
@@ -51,7 +51,7 @@ Public Class frmStartup
             DataPath = cSettings.sGet("Datapath", SettingsParent)
             RMP = New RMP3lib.RMPLibrary.clsComponent
             RMP.Startup(DataPath, True, SettingsFile)
-            Updater = New Spacejock.frmUpdater(cSettings, cLog, False)
+            Updater = New Lorbeto.frmUpdater(cSettings, cLog, False)
             RMP.DisableMail()
             RMP.ShowReminders()
             If Not cSettings.sGet("SilentStart", False) Then
@@ -81,7 +81,7 @@ Public Class frmStartup
             If RunOnExit <> "" Then
                 cFile.RunFile(RunOnExit)
                 ' Brief pause after starting the installer, before End terminates this process.
-                Spacejock.cDelay.Delay(1)
+                Lorbeto.cDelay.Delay(1)
             End If
         Catch ex As Exception
             cLog.AddAction(ex, Reflection.MethodBase.GetCurrentMethod())

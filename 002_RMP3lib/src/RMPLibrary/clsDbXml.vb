@@ -249,7 +249,7 @@ ErrHandler:
 	Private Function RandomIDCode() As String
 		
 		On Error GoTo ErrHandler
-		Randomize(Timer)
+		Randomize(Microsoft.VisualBasic.Timer)
 		RandomIDCode = Format(Rnd() * 100000, "000000")
 		
 		Exit Function

@@ -1,4 +1,4 @@
-Imports LorreNex
+Imports SJVars
 Namespace RMPLibrary
 
 Public Class clsEvent
@@ -282,7 +282,7 @@ Public Class clsEvent
                         iYear = OnOrAfterThisDate.Year
                         iMonth = OnOrAfterThisDate.Month
                         Do
-                            NewDueDate = New Date(iYear, iMonth, DayOfMonth)
+                            NewDueDate = New Date(iYear, iMonth, Math.Min(DayOfMonth, Date.DaysInMonth(iYear, iMonth)))
                             iMonth = iMonth + 1
                             If iMonth = 13 Then
                                 iMonth = 1
@@ -291,7 +291,7 @@ Public Class clsEvent
                         Loop Until NewDueDate >= OnOrAfterThisDate
                     Else
                         Do
-                            NewDueDate = New Date(iYear, iMonth, DayOfMonth)
+                            NewDueDate = New Date(iYear, iMonth, Math.Min(DayOfMonth, Date.DaysInMonth(iYear, iMonth)))
                             iYear = iYear + 1
                         Loop Until NewDueDate >= OnOrAfterThisDate
                     End If
@@ -350,10 +350,10 @@ Public Class clsEvent
                                 DoneIt = True
                             End If
                         Else
-                            If NewMonthDate >= OnOrAfterThisDate And NewMonthDate.Month = OnOrAfterThisDate.Month Then
+                            If NewMonthDate >= OnOrAfterThisDate And NewMonthDate.Month = MonthNumber Then
                                 DoneIt = True
                             Else
-                                NewMonthDate = New Date(NewMonthDate.Year, NewMonthDate.Month + 1, 1)
+                                NewMonthDate = New Date(NewMonthDate.Year, NewMonthDate.Month, 1).AddMonths(1)
                             End If
                         End If
                     Loop Until DoneIt
@@ -382,7 +382,7 @@ Public Class clsEvent
         Try
 
             'now set day of month to first of month
-            If Day(vStartingDate) <> 1 Then
+            If Microsoft.VisualBasic.Day(vStartingDate) <> 1 Then
                 vStartingDate = DateSerial(Year(vStartingDate), Month(vStartingDate), 1)
             End If
 

@@ -1,6 +1,6 @@
 Option Strict On   '11.21.1
 
-Imports LorreNex
+Imports SJVars
 Namespace RMPLibrary
 
 Class clsReminder

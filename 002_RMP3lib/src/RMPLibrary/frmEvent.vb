@@ -689,7 +689,7 @@ ErrHandler:
 
             Dim strNewDate As Date = SJVars.clsShared.cGetDate.GetDate("Enter start date for this event", tmpDate)
 
-            If strNewDate <> vbNullString Then
+            If strNewDate <> Nothing Then
                 senderLabel.Text = SJVars.clsShared.cDateSubs.ShortFormatDate(strNewDate)
             End If
 
@@ -717,7 +717,7 @@ ErrHandler:
             tmpTime = getTime.GetTime(TimeValue(txtTime.Text), False, "Enter the event time")
         End If
 
-        If tmpTime <> vbNullString Then
+        If tmpTime <> Nothing Then
             txtTime.Text = Format(tmpTime, "HH:mm")
         End If
 

@@ -6,7 +6,7 @@ Imports RMP3lib.RMPLibrary
 Namespace RMPLibrary
 Module modRMPSubs
     Const Modulename As String = "modShared"
-    Private Reminder As New clsReminder
+    Public Reminder As New clsReminder
     Public MailAvailable As Boolean = False                     'Used in frmEvents email section to know in advance 
 
     ' ----------------------------------------------------------------------------------------------

@@ -1,6 +1,6 @@
 Namespace RMPLibrary
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmAlarm
+Partial Class frmReminder
 #Region "Windows Form Designer generated code "
 	<System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
 		MyBase.New()
@@ -26,7 +26,7 @@ Partial Class frmAlarm
 	'It can be modified using the Windows Form Designer.
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmAlarm))
+		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmReminder))
 		Me.components = New System.ComponentModel.Container()
 		Me.ToolTip1 = New System.Windows.Forms.ToolTip(components)
 		Me.Timer1 = New System.Windows.Forms.Timer(components)
@@ -52,9 +52,9 @@ Partial Class frmAlarm
 		Me.RightToLeft = System.Windows.Forms.RightToLeft.No
 		Me.HelpButton = False
 		Me.WindowState = System.Windows.Forms.FormWindowState.Normal
-		Me.Name = "frmAlarm"
+		Me.Name = "frmReminder"
 		Me.Timer1.Interval = 10000
-		Me.Timer1.Enabled = True
+		Me.Timer1.Enabled = False
 		Me.Label2.TextAlign = System.Drawing.ContentAlignment.TopCenter
 		Me.Label2.Text = "Press any key (or click on message) to get rid of this reminder"
 		Me.Label2.Size = New System.Drawing.Size(465, 17)

@@ -1,0 +1,23 @@
+' Stand-in for the maker's Lorbeto library, written from its callers.
+Namespace Lorbeto
+    ''' <summary>Lets the user pick a backup zip to restore.</summary>
+    Public Class clsBackup
+        Private ReadOnly cLog As SJVars.clsLog
+
+        Public Sub New(log As SJVars.clsLog)
+            cLog = log
+        End Sub
+
+        ''' <summary>Returns the chosen zip path, or "" when cancelled.</summary>
+        Public Function GetRestoreFilename(folder As String) As String
+            Using dlg As New OpenFileDialog()
+                dlg.Title = "Choose a backup to restore"
+                dlg.Filter = "Zip files (*.zip)|*.zip"
+                dlg.InitialDirectory = folder
+                dlg.CheckFileExists = True
+                If dlg.ShowDialog() = DialogResult.OK Then Return dlg.FileName
+            End Using
+            Return ""
+        End Function
+    End Class
+End Namespace
