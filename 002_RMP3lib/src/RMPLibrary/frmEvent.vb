@@ -96,6 +96,7 @@ ErrHandler:
 
         SaveData = False
         ' Hidden, not closed, so the caller can still read SaveData and EventData.
+        DialogResult = DialogResult.Cancel
         Me.Hide()
 
         Application.DoEvents()
@@ -142,6 +143,7 @@ ErrHandler:
         If CopyFormToData() Then
             SJVars.clsShared.cLog.AddAction("Event saved", "", "")
             SaveData = True
+            DialogResult = DialogResult.OK
             Me.Hide()
             Application.DoEvents()
         Else
@@ -270,9 +272,9 @@ ErrHandler:
 
         SJVars.clsShared.cSettings.StoreWindowSettings("RmpEvent", Me)
 
-        If eventArgs.CloseReason = CloseReason.UserClosing Then
-            ' A close by the user counts as cancel. Save and Cancel only hide the form, so they
-            ' never reach this with UserClosing.
+        If eventArgs.CloseReason = CloseReason.UserClosing And DialogResult = DialogResult.None Then
+            ' A close by the user counts as cancel. Save and Cancel set DialogResult before they
+            ' hide the form, since Mono ends their dialog with UserClosing too.
             SaveData = False
         End If
 

@@ -21,6 +21,7 @@ Friend Class frmOptions
     Private Sub cmdAbort_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAbort.Click
         On Error GoTo Err_cmdAbort_Click
         Abort = True
+        DialogResult = DialogResult.Cancel
         Me.Hide()
         System.Windows.Forms.Application.DoEvents()
         Exit Sub
@@ -157,6 +158,7 @@ Err_cmdAbort_Click:
             RaiseEvent SaveSettings()
             modRMP.Initialised = True
         End If
+        DialogResult = DialogResult.OK
         Me.Hide()
         System.Windows.Forms.Application.DoEvents()
         Exit Sub
@@ -198,9 +200,9 @@ Err_frmOptions_Load:
 
     Private Sub frmOptions_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel, UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-        ' Closing from the title bar counts as cancelling, while Hide in Save or Cancel does not
-        ' raise this event.
-        If UnloadMode = System.Windows.Forms.CloseReason.UserClosing Then
+        ' Closing from the title bar counts as cancelling. Save and Cancel set DialogResult before
+        ' they hide the form, since Mono ends their dialog with UserClosing too.
+        If UnloadMode = System.Windows.Forms.CloseReason.UserClosing And DialogResult = DialogResult.None Then
             Abort = True
         End If
         eventArgs.Cancel = Cancel

@@ -23,6 +23,7 @@ Friend Class frmReminder
 	''' Shows the reminder; it sounds and beeps only with MakeNoise set and the NoSounds setting off.
 	''' </summary>
 	Public Sub ActivateTimer()
+		TopMost = True
 		Show()
 		BringToFront()
 		If MakeNoise And Not SJVars.clsShared.cSettings.sGet(rmpNoSounds, False) Then
