@@ -13,6 +13,7 @@ Friend Module TestSupport
     ' The text of every message box answered, in order.
     Public Messages As New List(Of String)
     Private Answered As New HashSet(Of Form)
+    Private Pending As New List(Of Timer)
 
     Public Function NewFolder() As String
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "rmp3test", Guid.NewGuid.ToString("N"))
@@ -43,6 +44,7 @@ Friend Module TestSupport
     ''' </summary>
     Public Sub WhenShown(Of T As Form)(ByVal Answer As Action(Of T), Optional ByVal TypeName As String = "")
         Dim Tmr As New Timer With {.Interval = 50}
+        Pending.Add(Tmr)
         AddHandler Tmr.Tick,
             Sub()
                 Dim Found As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(
@@ -64,9 +66,61 @@ Friend Module TestSupport
             End Sub, "MessageBoxForm")
     End Sub
 
+    ''' <summary>The visible main window, shown as ShowMain shows it.</summary>
+    Public Function MainWindow() As frmMain
+        Component.ShowMain()
+        Return Application.OpenForms.OfType(Of frmMain)().Last(Function(f) f.Visible)
+    End Function
+
+    ''' <summary>
+    ''' Closes a dialog or message box (keeping its text in Messages) that no answer took within
+    ''' two seconds, so that a broken job fails its test instead of hanging the run.
+    ''' </summary>
+    Public Function StartWatchdog() As Timer
+        Dim Seen As New Dictionary(Of Form, Date)
+        Dim Tmr As New Timer With {.Interval = 250}
+        AddHandler Tmr.Tick,
+            Sub()
+                For Each F As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                    If Not Seen.ContainsKey(F) Then Seen(F) = Now
+                    If (Now - Seen(F)).TotalSeconds < 2 Then Continue For
+                    Seen.Remove(F)
+                    If F.GetType.Name = "MessageBoxForm" Then
+                        Messages.Add(CStr(F.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F)))
+                        F.Controls.OfType(Of Button)().First().PerformClick()
+                    Else
+                        F.Close()
+                    End If
+                Next
+            End Sub
+        Tmr.Start()
+        Return Tmr
+    End Function
+
+    ''' <summary>Drops the answers that no form took, so that none answers the next test's dialog.</summary>
+    Public Sub DropAnswers()
+        For Each Tmr As Timer In Pending
+            Tmr.Dispose()
+        Next
+        Pending.Clear()
+    End Sub
+
     ''' <summary>Runs the friend or private member Name of an object, such as a form's click handler.</summary>
     Public Function Invoke(ByVal Target As Object, ByVal Name As String, ParamArray Args() As Object) As Object
         Return Target.GetType.GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(Target, Args)
     End Function
 
 End Module
+
+''' <summary>A test class whose tests may open dialogs: guarded by the watchdog, answers dropped at the end.</summary>
+Public MustInherit Class DialogTest
+    Implements IDisposable
+
+    Private ReadOnly Watchdog As Timer = StartWatchdog()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Watchdog.Dispose()
+        DropAnswers()
+    End Sub
+
+End Class

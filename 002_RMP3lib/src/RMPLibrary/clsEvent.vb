@@ -41,7 +41,7 @@ Public Class clsEvent
 
     Public Function NameInShared(ByVal NameToLookFor As String) As Boolean
 
-        If InStr(1, ShareNames, NameToLookFor + vbCrLf, CompareMethod.Text) > 0 Then
+        If InStr(1, vbCrLf & ShareNames, vbCrLf & NameToLookFor & vbCrLf, CompareMethod.Text) > 0 Then
             NameInShared = True
         Else
             NameInShared = False
@@ -316,7 +316,8 @@ Public Class clsEvent
                     NewDueDate = StartDate
 
                     Do Until NewDueDate >= OnOrAfterThisDate
-                        NewDueDate = NewDueDate.AddMonths(Period)
+                        iMonth = iMonth + Period
+                        NewDueDate = StartDate.AddMonths(iMonth)
                     Loop
 
                 Case eRecurrenceType.RecurringWeekly

@@ -16,7 +16,7 @@ Friend Class frmReminder
 	End Sub
 	
 	Public Sub AddToList(ByVal ThisEvent As clsEvent)
-		lbl_reminder.Text = lbl_reminder.Text & Format(ThisEvent.DueDate, "ddd dd MMM yyyy") & "   " & ThisEvent.DescSingleLine & vbCrLf
+		lbl_reminder.Text = lbl_reminder.Text & Format(ThisEvent.DueDate, "ddd dd MMM yyyy") & "   " & ThisEvent.DescSingleLine.Replace("&", "&&") & vbCrLf
 	End Sub
 	
 	''' <summary>

@@ -76,9 +76,10 @@ ErrNextModule:
                 impCalLogZip = New SJZip.clsUnZip(sZipFile)
 
                 ' Only the two database files are unpacked; the task list and log in the zip are
-                ' not restored.
+                ' not restored. Success rests on the events file: a backup made before any event
+                ' expired holds no expired file.
                 bSuccess = impCalLogZip.UnPack(cFile.FileOnly(DBEvents.DBFilename), ToFolder)
-                bSuccess = impCalLogZip.UnPack(cFile.FileOnly(DBExpired.DBFilename), ToFolder)
+                impCalLogZip.UnPack(cFile.FileOnly(DBExpired.DBFilename), ToFolder)
 
                 If bSuccess = True Then
                     DBEvents.Clear()

@@ -172,8 +172,8 @@ Errorhandler:
         End If
 
         ' The next due date is calculated from the day after the current due date, so a pushed
-        ' event never keeps its old due date.
-        ThisEvent.CalcNextAfterDate(ThisEvent.DueDate.AddDays(1))
+        ' event never keeps its old due date, and from today at the earliest.
+        ThisEvent.CalcNextAfterDate(If(ThisEvent.DueDate < TodaysDate(), TodaysDate(), ThisEvent.DueDate.AddDays(1)))
 
         ' The event is stored and saved in the main list before it is removed from the expired
         ' list. A failure in between leaves it in both lists rather than in neither.
