@@ -42,7 +42,7 @@ Public Class EventJobsTests
                            AnswerDate(StartDate)
                            ClickOn(f.lblDailyStartDate)
                            f.chkTimed.Checked = True
-                           AnswerTime(Today.Add(New TimeSpan(7, 45, 0)))
+                           AnswerDate(Today.Add(New TimeSpan(7, 45, 0)))
                            ClickOn(f.txtTime)
                            f.cmdSave.PerformClick()
                        End Sub)
@@ -63,7 +63,7 @@ Public Class EventJobsTests
                            Before = {f.txtTime.Text, f.lblDailyStartDate.Text}
                            AnswerDate(Nothing)
                            ClickOn(f.lblDailyStartDate)
-                           AnswerTime(Nothing)
+                           AnswerDate(Nothing)
                            ClickOn(f.txtTime)
                            After = {f.txtTime.Text, f.lblDailyStartDate.Text}
                        End Sub)
@@ -244,21 +244,13 @@ Public Class EventJobsTests
         Return Application.OpenForms.OfType(Of frmReminder)().Last(Function(r) r.Visible AndAlso r.Text = Heading)
     End Function
 
-    ' Answers the next date or time picker: OK with Value, or Cancel when Value is Nothing.
+    ' Answers the next date or time picker (one form): OK with Value, or Cancel when Value is Nothing.
     Private Shared Sub AnswerDate(ByVal Value As Date?)
         WhenShown(Of frmGetDate)(Sub(d)
                                      If Value.HasValue Then d.dtpDate.Value = Value.Value
                                      Dim B As Button = If(Value.HasValue, d.cmdOK, d.cmdCancel)
                                      B.PerformClick()
                                  End Sub)
-    End Sub
-
-    Private Shared Sub AnswerTime(ByVal Value As Date?)
-        WhenShown(Of Lorbeto.frmGetTime)(Sub(t)
-                                             If Value.HasValue Then t.dtpTime.Value = Value.Value
-                                             Dim B As Button = If(Value.HasValue, t.cmdOK, t.cmdCancel)
-                                             B.PerformClick()
-                                         End Sub)
     End Sub
 
     Private Shared Sub ClickOn(ByVal Target As Control)

@@ -12,6 +12,7 @@ Namespace SJVars
         End Function
     End Class
 
+    ' The date picker; with a time format (Lorbeto's clsGetTime) it picks a time of day instead.
     Friend Class frmGetDate
         Inherits Form
 
@@ -20,7 +21,7 @@ Namespace SJVars
         Friend cmdOK As New Button
         Friend cmdCancel As New Button
 
-        Public Sub New(sPrompt As String, dStart As Date)
+        Public Sub New(sPrompt As String, dStart As Date, Optional sTimeFormat As String = "")
             Text = "Date"
             FormBorderStyle = FormBorderStyle.FixedDialog
             StartPosition = FormStartPosition.CenterScreen
@@ -32,6 +33,12 @@ Namespace SJVars
             lblPrompt.Text = sPrompt
             lblPrompt.SetBounds(10, 10, 240, 20)
             dtpDate.Format = DateTimePickerFormat.Short
+            If sTimeFormat <> "" Then
+                Text = "Time"
+                dtpDate.Format = DateTimePickerFormat.Custom
+                dtpDate.CustomFormat = sTimeFormat
+                dtpDate.ShowUpDown = True
+            End If
             dtpDate.SetBounds(10, 35, 240, 24)
             If dStart >= dtpDate.MinDate AndAlso dStart <= dtpDate.MaxDate Then dtpDate.Value = dStart Else dtpDate.Value = Today
             cmdOK.Text = "OK"
