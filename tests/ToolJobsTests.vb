@@ -240,6 +240,14 @@ Public Class ToolJobsTests
         Assert.Equal(5, Got.Category)
         Assert.Contains(MainWindow().lvEvents.Items.Cast(Of ListViewItem),
                         Function(i) i.SubItems(2).Text = "Team lunch" AndAlso i.SubItems(3).Text = "Work")
+
+        ' When Ann's file changes, Bob's main window reloads it on its next refresh.
+        Dim AnnPath As String = Path.Combine(SharedFolder, "Shared_Ann.xml")
+        Dim Party As New clsEvent With {.IDCode = "777777", .Desc = "Party", .DueDate = Today.AddDays(4), .Owner = "Ann", .SharedEvent = True}
+        File.AppendAllText(AnnPath, Party.DataToXML())
+        File.SetLastWriteTime(AnnPath, Now.AddMinutes(1))
+        Invoke(MainWindow(), "tmrRefresh_Tick", Nothing, EventArgs.Empty)
+        Assert.Contains(MainWindow().lvEvents.Items.Cast(Of ListViewItem), Function(i) i.SubItems(2).Text = "Party")
     End Sub
 
     <Fact>
