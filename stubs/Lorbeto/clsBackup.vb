@@ -10,14 +10,7 @@ Namespace Lorbeto
 
         ''' <summary>Returns the chosen zip path, or "" when cancelled.</summary>
         Public Function GetRestoreFilename(folder As String) As String
-            Using dlg As New OpenFileDialog()
-                dlg.Title = "Choose a backup to restore"
-                dlg.Filter = "Zip files (*.zip)|*.zip"
-                dlg.InitialDirectory = folder
-                dlg.CheckFileExists = True
-                If dlg.ShowDialog() = DialogResult.OK Then Return dlg.FileName
-            End Using
-            Return ""
+            Return SJVars.clsShared.cFileSel.AskForFilename("Choose a backup to restore", folder, "*.zip")
         End Function
     End Class
 End Namespace
