@@ -150,14 +150,17 @@ Friend Class frmMain
     ''' </summary>
     Private Sub tmrRefresh_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrRefresh.Tick
         Dim Networked As Boolean = cSettings.sGet(rmpNetworked, False)
-        Dim Changed As Boolean = DBEvents.DatabaseChanged() Or DBExpired.DatabaseChanged() Or (Networked AndAlso DBShared.DatabaseChanged())
+        Dim Changed As Boolean = DBEvents.DatabaseChanged() Or DBExpired.DatabaseChanged()
 
         Reminder.DisplayAlarms(DBEvents)
         If Networked Then Reminder.DisplayAlarms(DBShared)
 
         DBEvents.LoadDBIfChanged(DBFilename)
         DBExpired.LoadDBIfChanged(ExpiredFilename)
-        If Networked AndAlso DBShared.DatabaseChanged() Then DBShared.LoadMultiple(Path.Combine(cSettings.sGet("SharedDatapath", DataPath), "RMPShared.ini"))
+        If Networked AndAlso DBShared.DatabaseChanged() Then
+            DBShared.LoadMultiple(Path.Combine(cSettings.sGet("SharedDatapath", DataPath), "RMPShared.ini"))
+            Changed = True
+        End If
 
         If LastReminderDay <> TodaysDate() Then
             LastReminderDay = TodaysDate()
