@@ -2,10 +2,8 @@
 Namespace Lorbeto
     ''' <summary>Lets the user pick a backup zip to restore.</summary>
     Public Class clsBackup
-        Private ReadOnly cLog As SJVars.clsLog
-
+        ' The caller hands in its log; nothing here needs it.
         Public Sub New(log As SJVars.clsLog)
-            cLog = log
         End Sub
 
         ''' <summary>Returns the chosen zip path, or "" when cancelled.</summary>

@@ -2,10 +2,8 @@
 Namespace Lorbeto
     ''' <summary>Locates (and creates) the per-user settings folder.</summary>
     Public Class clsFindSettingsFolder
-        Private ReadOnly cLog As SJVars.clsLog
-
+        ' The caller hands in its log; nothing here needs it.
         Public Sub New(log As SJVars.clsLog)
-            cLog = log
         End Sub
 
         ''' <summary>Returns ApplicationData\RMP3, where fileName is expected (it need not exist).</summary>

@@ -2,10 +2,8 @@
 Namespace Lorbeto
     ''' <summary>Asks the user for a time of day.</summary>
     Public Class clsGetTime
-        Private ReadOnly cLog As SJVars.clsLog
-
+        ' The caller hands in its log; nothing here needs it.
         Public Sub New(log As SJVars.clsLog)
-            cLog = log
         End Sub
 
         ''' <summary>Returns today's date plus the picked time, or Nothing when cancelled.</summary>
