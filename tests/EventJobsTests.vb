@@ -97,16 +97,31 @@ Public Class EventJobsTests
     End Sub
 
     <Fact>
-    Public Sub Edit_ExpiredEventMovesBackToCurrent()
+    Public Sub Edit_CancelledEditKeepsEventAndSavedExpiredEventMovesBack()
         Dim Folder As String = NewFolder()
         WriteDb(Folder, "Expired.xml", NewEvent("100002", "Old", Today.AddDays(-2)))
         StartOn("", Folder)
         Dim Main As frmMain = MainWindow()
+        ' A refused save, then Cancel: the event stays as it was.
+        Row(Main, "100002").Selected = True
+        WhenShown(Of frmEvent)(Sub(f)
+                                   f.txtDesc.Text = "Changed"
+                                   f.TabControl1.SelectedIndex = eRecurrenceType.NormalMonthly
+                                   f.txtDayOfMonth.Text = "x"
+                                   AnswerMsgBox()
+                                   f.cmdSave.PerformClick()
+                                   f.cmdAbort.PerformClick()
+                               End Sub)
+        Main.tbEdit.PerformClick()
+        Assert.Equal("Please enter a valid day of the month", Messages.Single())
+        Assert.Equal("Old", Row(Main, "100002").SubItems(2).Text)
+
         Row(Main, "100002").Selected = True
         WhenShown(Of frmEvent)(Sub(f) f.cmdSave.PerformClick())
         Main.tbEdit.PerformClick()
         Assert.Empty(Stored(Folder, "Expired.xml"))
-        Assert.Equal(Today, Stored(Folder, "Events.xml").Single(Function(e) e.IDCode = "100002").DueDate)
+        Dim Saved As clsEvent = Stored(Folder, "Events.xml").Single(Function(e) e.IDCode = "100002")
+        Assert.Equal({"Old", Today.ToString("d")}, {Saved.Desc, Saved.DueDate.ToString("d")})
     End Sub
 
     <Fact>
@@ -167,6 +182,10 @@ Public Class EventJobsTests
         Main.tbPush.PerformClick()
         Assert.Empty(Stored(Folder, "Expired.xml"))
         Assert.Equal(Today.AddDays(ExpectedDay), Stored(Folder, "Events.xml").Single().DueDate)
+        ' The pushed event counts as current at once: Delete removes it from Events.xml.
+        Row(Main, "100001").Selected = True
+        Main.tbDelete.PerformClick()
+        Assert.Empty(Stored(Folder, "Events.xml"))
     End Sub
 
     <Fact>
@@ -177,9 +196,15 @@ Public Class EventJobsTests
         WriteDb(Folder, "Events.xml", NewEvent("100001", "Parcel", Today.AddDays(-1)), Repeating)
         StartOn("", Folder)
         Component.ShowReminders()
-        Assert.Equal("Parcel", Stored(Folder, "Expired.xml").Single().Desc)
+        Dim Parcel As clsEvent = Stored(Folder, "Expired.xml").Single()
+        Assert.Equal("Parcel", Parcel.Desc)
         Dim Current As clsEvent = Stored(Folder, "Events.xml").Single()
         Assert.Equal({"Pills", Today.AddDays(1).ToString("d")}, {Current.Desc, Current.DueDate.ToString("d")})
+        ' The moved event counts as expired at once: Delete removes it from Expired.xml.
+        Dim Main As frmMain = MainWindow()
+        Row(Main, Parcel.IDCode).Selected = True
+        Main.tbDelete.PerformClick()
+        Assert.Empty(Stored(Folder, "Expired.xml"))
     End Sub
 
     <Fact>
@@ -197,6 +222,7 @@ Public Class EventJobsTests
         Invoke(Todays, "OnKeyPress", New KeyPressEventArgs("x"c))
         Assert.False(Todays.Visible)
         Assert.False(Todays.Timer1.Enabled)
+        Assert.Equal("", Todays.lbl_reminder.Text)
     End Sub
 
     ' The reminder beeps on (Timer1) only once activated, with MakeNoise, and NoSounds off.

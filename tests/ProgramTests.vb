@@ -70,11 +70,11 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub Exit_ShutDownClosesRemindersAndSavesSettings()
+    Public Sub Exit_ShutDownClosesRemindersAndSavesSettingsAndPlace()
         Dim Ini As String = Path.Combine(StartOn("Owner=Ann" & vbLf & "NoSounds=True"), "Rmp.ini")
         DBEvents.StoreRecord(New clsEvent With {.Desc = "Dentist", .DueDate = Today, .Owner = "Ann"})
         Component.ShowReminders()
-        Component.ShowMain()
+        MainWindow().Left = 123
         Assert.Contains(Application.OpenForms.OfType(Of frmReminder), Function(f) f.Visible AndAlso f.Text = "TODAY!")
         clsShared.cSettings.sSet("ExitMarker", "42")
 
@@ -83,6 +83,7 @@ Public Class ProgramTests
         Assert.DoesNotContain(Application.OpenForms.OfType(Of Form), Function(f) f.Visible AndAlso (TypeOf f Is frmReminder OrElse TypeOf f Is frmMain))
         Assert.Equal(Ini, RMPVar.SettingsFile)
         Assert.Contains("ExitMarker=42", File.ReadAllLines(Ini))
+        Assert.Contains("MainLeft=123", File.ReadAllLines(Ini))
     End Sub
 
 End Class

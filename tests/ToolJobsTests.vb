@@ -31,9 +31,9 @@ Public Class ToolJobsTests
     End Sub
 
     <Fact>
-    Public Sub Alarm_ShowsAlarmOnceAndRunsFile()
+    Public Sub Alarm_ShowsAlarmOnceAndRunsFile_DailyAlarmAloneNextDay()
         StartOn("Owner=Ann" & vbLf & "NoSounds=True")
-        If Now.Second >= 57 Then Threading.Thread.Sleep(4000)
+        If Now.Second >= 50 Then Threading.Thread.Sleep(11000)
         Dim Marker As String = Path.Combine(NewFolder(), "ran")
         Dim Script As String = Path.Combine(NewFolder(), "job.sh")
         File.WriteAllText(Script, "#!/bin/sh" & vbLf & "touch '" & Marker & "'" & vbLf)
@@ -53,6 +53,19 @@ Public Class ToolJobsTests
         Assert.Single(Split(Window.lbl_reminder.Text, "Dentist").Skip(1))
         Assert.DoesNotContain("Nightly job", Window.lbl_reminder.Text)
         Assert.True(Alarm.AlarmSounded And Exec.AlarmSounded)
+
+        ' Dismissed; made daily and due yesterday, it sounds again once the main window's refresh
+        ' sees a new day, and the window shows it alone.
+        Invoke(Window, "OnKeyPress", New KeyPressEventArgs("x"c))
+        Alarm.Recurring = True : Alarm.RecurrenceType = eRecurrenceType.RecurringDaily : Alarm.Period = 1
+        Alarm.StartDate = Today.AddDays(-1) : Alarm.DueDate = Today.AddDays(-1)
+        Dim Main As frmMain = MainWindow()
+        Main.GetType.GetField("LastReminderDay", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Main, Today.AddDays(-1))
+        Invoke(Main, "tmrRefresh_Tick", Nothing, EventArgs.Empty)
+        Invoke(Main, "tmrRefresh_Tick", Nothing, EventArgs.Empty)
+        Assert.Equal(Today, Alarm.DueDate)
+        Assert.True(Window.Visible)
+        Assert.Single(Split(Window.lbl_reminder.Text, "Dentist").Skip(1))
         Dim Until As Date = Now.AddSeconds(5)
         Do Until File.Exists(Marker) OrElse Now > Until
             Threading.Thread.Sleep(100)

@@ -43,13 +43,14 @@ Public Class clsComponent
     End Sub
 
     ''' <summary>
-    ''' Closes the reminder windows and the main window, and saves the settings to the file that
-    ''' Startup was given.
+    ''' Closes the reminder windows and the main window, keeping its place, and saves the settings
+    ''' to the file that Startup was given.
     ''' </summary>
     Public Sub ShutDown()
         Reminder.Terminate()
         fMain.tmrRefresh.Enabled = False
         fMain.niTray.Visible = False
+        If fMain.Visible Then cSettings.StoreWindowSettings("Main", fMain)
         fMain.Hide()
         cSettings.SaveSettings(RMPVar.SettingsFile)
     End Sub

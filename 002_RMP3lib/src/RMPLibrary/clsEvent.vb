@@ -271,6 +271,7 @@ Public Class clsEvent
         Try
 
             MailSent = False
+            AlarmSounded = False
 
             Select Case RecurrenceType
 

@@ -45,6 +45,7 @@ Class clsReminder
                     clsShared.cLog.AddAction("Event moved to Expired database: " & mEvent.DueDate & " " & mEvent.Desc, "", "")
                     modRMP.DBEvents.AllEvents.Remove(i)
                     'ok...so what do we do if not recurring? Move to Expired
+                    mEvent.ExpiredEvent = True
                     modRMP.DBExpired.StoreRecord(mEvent, True)
                     vbQ = True
                 End If

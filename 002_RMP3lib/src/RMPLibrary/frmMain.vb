@@ -65,7 +65,8 @@ Friend Class frmMain
         Dim ThisEvent As clsEvent = SelectedEvent()
         If ThisEvent Is Nothing Then Exit Sub
         EditEvent(ThisEvent.IDCode, ThisEvent.ExpiredEvent, False)
-        RefreshList()
+        ' A cancelled edit may have changed the stored event: read the events back from their files.
+        ReloadEvents()
     End Sub
 
     Private Sub tbDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbDelete.Click

@@ -77,6 +77,7 @@ Friend Class frmReminder
 		
 		SJVars.clsShared.cSettings.StoreWindowSettings("Alarm", Me)
 		StopTimer()
+		ClearList()
 		Me.Hide()
 		
 	End Sub

@@ -177,6 +177,7 @@ Errorhandler:
 
         ' The event is stored and saved in the main list before it is removed from the expired
         ' list. A failure in between leaves it in both lists rather than in neither.
+        ThisEvent.ExpiredEvent = False
         DBEvents.StoreRecord(ThisEvent, False)
         ' 21/05 Added savedb code as with push from main screen wasnt working.
         SaveDatabase()
