@@ -208,13 +208,16 @@ Public Class EventJobsTests
     End Sub
 
     <Fact>
-    Public Sub Reminders_ListTodayAndComingUp_KeyPressDismisses()
+    Public Sub Reminders_ListTodayAndComingUp_MissingWavIsLogged_KeyPressDismisses()
         Dim Folder As String = NewFolder()
         Dim Dentist As clsEvent = NewEvent("100001", "Dentist", Today)
         Dentist.PlayWav = True
+        Dentist.WavFile = Path.Combine(Folder, "gone.wav")
         WriteDb(Folder, "Events.xml", Dentist, NewEvent("100002", "Birthday", Today.AddDays(2)))
         StartOn("NoSounds=False", Folder)
         Component.ShowReminders()
+        ' A sound file that is gone is logged, and the reminder still shows and beeps.
+        Assert.Contains("gone.wav", File.ReadAllText(Path.Combine(Folder, "log.txt")))
         Dim Todays As frmReminder = ShownReminder("TODAY!"), Coming As frmReminder = ShownReminder("COMING UP")
         Assert.Equal({True, False, False, True}, {Todays.lbl_reminder.Text.Contains("Dentist"), Todays.lbl_reminder.Text.Contains("Birthday"),
                                                   Coming.lbl_reminder.Text.Contains("Dentist"), Coming.lbl_reminder.Text.Contains("Birthday")})

@@ -30,6 +30,7 @@ Friend Class frmReminder
 			Try
 				If WavFileName = "" Then WavFileName = DefaultWavFile()
 				Dim Player As New System.Media.SoundPlayer(WavFileName)
+				Player.Load()
 				Player.Play()
 			Catch ex As Exception
 				SJVars.clsShared.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod)
