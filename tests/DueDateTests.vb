@@ -13,11 +13,13 @@ Public Class DueDateTests
     End Function
 
     ' Day of week: bit 2^1 is Monday ... 2^7 Sunday; the base day itself counts. 2024-01-03 is a Wednesday.
+    ' With no day ticked the search ends a week on.
     <Theory>
     <InlineData(8, "2024-01-03", "2024-01-03")>
     <InlineData(2, "2024-01-03", "2024-01-08")>
     <InlineData(128, "2024-01-03", "2024-01-07")>
     <InlineData(2 + 64, "2024-01-03", "2024-01-06")>
+    <InlineData(0, "2024-01-03", "2024-01-10")>
     Public Sub DayOfWeek_NextTickedDay(ByVal WeekDays As Integer, ByVal BaseDate As String, ByVal Expected As String)
         Dim Ev As New clsEvent With {.RecurrenceType = eRecurrenceType.Daily, .WeekDays = WeekDays}
         Assert.Equal(D(Expected), NextAfter(Ev, BaseDate))

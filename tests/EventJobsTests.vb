@@ -31,10 +31,16 @@ Public Class EventJobsTests
         Assert.NotEqual(Current.ForeColor, Old.ForeColor)
     End Sub
 
-    <Fact>
-    Public Sub Add_SavesEveryXDaysEventWithPickedStartAndTime()
+    ' A time just after midnight gives an alarm the evening before; a sound picked while Custom
+    ' Sound is off is kept.
+    <Theory>
+    <InlineData(7, 45, "07:15")>
+    <InlineData(0, 10, "23:40")>
+    Public Sub Add_SavesEveryXDaysEventWithPickedStartTimeAndSound(ByVal Hour As Integer, ByVal Minute As Integer, ByVal AlarmAt As String)
         Dim Folder As String = StartOn()
         Dim StartDate As Date = Today.AddDays(-4)
+        Dim Sound As String = Path.Combine(Folder, "ding.wav")
+        File.WriteAllText(Sound, "")
         AddThroughMain(Sub(f)
                            f.txtDesc.Text = "Water plants"
                            f.TabControl1.SelectedIndex = eRecurrenceType.RecurringDaily
@@ -42,14 +48,16 @@ Public Class EventJobsTests
                            AnswerDate(StartDate)
                            ClickOn(f.lblDailyStartDate)
                            f.chkTimed.Checked = True
-                           AnswerDate(Today.Add(New TimeSpan(7, 45, 0)))
+                           AnswerDate(Today.Add(New TimeSpan(Hour, Minute, 0)))
                            ClickOn(f.txtTime)
+                           AnswerOpenFile(Sound)
+                           ClickOn(f.cmdPickWav)
                            f.cmdSave.PerformClick()
                        End Sub)
         Assert.Empty(Messages)
         Dim Saved As clsEvent = Stored(Folder, "Events.xml").Single()
-        Assert.Equal({"Water plants", StartDate.ToString("d"), Today.AddDays(2).ToString("d"), "07:45", "07:15"},
-                     {Saved.Desc, Saved.StartDate.ToString("d"), Saved.DueDate.ToString("d"), Saved.DueTime.ToString("HH:mm"), Saved.AlarmTime.ToString("HH:mm")})
+        Assert.Equal({"Water plants", StartDate.ToString("d"), Today.AddDays(2).ToString("d"), New TimeSpan(Hour, Minute, 0).ToString("hh\:mm"), AlarmAt, Sound},
+                     {Saved.Desc, Saved.StartDate.ToString("d"), Saved.DueDate.ToString("d"), Saved.DueTime.ToString("HH:mm"), Saved.AlarmTime.ToString("HH:mm"), Saved.WavFile})
     End Sub
 
     <Fact>

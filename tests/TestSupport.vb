@@ -66,6 +66,14 @@ Friend Module TestSupport
             End Sub, "MessageBoxForm")
     End Sub
 
+    ' Answers the next OpenFileDialog (a CommonDialog+DialogForm under Mono) with FileName.
+    Public Sub AnswerOpenFile(ByVal FileName As String)
+        WhenShown(Of Form)(Sub(f)
+                               f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = FileName
+                               f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                           End Sub, "DialogForm")
+    End Sub
+
     ''' <summary>The visible main window, shown as ShowMain shows it.</summary>
     Public Function MainWindow() As frmMain
         Component.ShowMain()

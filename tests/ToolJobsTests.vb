@@ -286,14 +286,6 @@ Public Class ToolJobsTests
         Assert.Equal({"For Bob"}, Descs(DBShared))
     End Sub
 
-    ' Answers Lorbeto.clsBackup's OpenFileDialog (a CommonDialog+DialogForm under Mono) with Zip.
-    Private Shared Sub AnswerOpenFile(ByVal Zip As String)
-        WhenShown(Of Form)(Sub(f)
-                               f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = Zip
-                               f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
-                           End Sub, "DialogForm")
-    End Sub
-
     ' Saves a "Dentist" event (and an expired one if asked), starts again so that the autobackup
     ' holds them, then replaces the events. Returns the Autobackups folder.
     Private Shared Function BackedUpThenChanged(ByVal WithExpired As Boolean) As String

@@ -25,12 +25,6 @@ Public Class frmStartup
         RMP3lib.RMPLibrary.modRMP2Constants.RunningAsExe = True
 
         Try
-            clsShared.cFile.MkMissingDir(DataPath)
-        Catch ex As Exception
-
-        End Try
-
-        Try
             ' Redirected before the first LogEvent, so the startup entry lands in log.txt beside
             ' Rmp.ini.
             clsShared.cLog.OverrideLogFilename(IO.Path.Combine(SettingsParent, "log.txt"))
@@ -49,6 +43,11 @@ Public Class frmStartup
         Try
             ' With no "Datapath" setting, data lives in the settings folder.
             DataPath = cSettings.sGet("Datapath", SettingsParent)
+            Try
+                clsShared.cFile.MkMissingDir(DataPath)
+            Catch ex As Exception
+
+            End Try
             RMP = New RMP3lib.RMPLibrary.clsComponent
             RMP.Startup(DataPath, True, SettingsFile)
             Updater = New Lorbeto.frmUpdater(cSettings, cLog, False)

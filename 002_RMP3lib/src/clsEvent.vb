@@ -40,7 +40,7 @@ Public Class clsEvent
   Public SharedEvent As Boolean
 
   Public Function NameInShared(ByVal NameToLookFor As String) As Boolean
-    If InStr(1, ShareNames, NameToLookFor & vbCrLf, CompareMethod.Text) > 0 Then
+    If InStr(1, vbCrLf & ShareNames, vbCrLf & NameToLookFor & vbCrLf, CompareMethod.Text) > 0 Then
       Return True
     Else
       Return False
@@ -305,7 +305,8 @@ Public Class clsEvent
           Else
             NextDate = NextDate.FromOADate(NextDate.ToOADate + 1)
           End If
-        Loop Until Complete
+          'with no day ticked the search ends a week on
+        Loop Until Complete Or NextMonth >= 7
 
 
       Case eRecurrenceType.RecurringMonthly   '****MONTHLY EVENT****
@@ -313,8 +314,8 @@ Public Class clsEvent
         NextDate = Me.StartDate
         Do While DateTime.Compare(NextDate, BaseDate.Date) < 0
           NextMonth = NextMonth + 1
-          'increase the month by the period until its greater than the current month
-          NextDate = DateSerial(Year(NextDate), Month(NextDate) + Me.Period, NextDate.Day)
+          'increase the month by the period until its greater than the current month, counted from the start date
+          NextDate = DateAdd(DateInterval.Month, NextMonth * Me.Period, Me.StartDate)
         Loop
 
       Case eRecurrenceType.RecurringWeekly  '****WEEKLY EVENT****
@@ -421,7 +422,7 @@ ErrHnd:
     Me.IDCode = clsShared.cHtml.ExtractString(XMLRecord, "<IDCode>", "</IDCode>")
     Me.AlarmSet = clsShared.cHtml.ExtractBool(XMLRecord, "<AlarmSet>", "</AlarmSet>")
     Me.AlarmTime = clsShared.cHtml.ExtractDate(XMLRecord, "<AlarmTime>", "</AlarmTime>")
-    Me.Daynumber = clsShared.cHtml.ExtractInt(XMLRecord, "<Daynumber>", "</Daynumber>")
+    Me.Daynumber = clsShared.cHtml.ExtractInt(XMLRecord, "<DayNumber>", "</DayNumber>")
     Me.DayOfMonth = clsShared.cHtml.ExtractInt(XMLRecord, "<DayOfMonth>", "</DayOfMonth>")
     Me.DayOfWeek = clsShared.cHtml.ExtractInt(XMLRecord, "<DayOfWeek>", "</DayOfWeek>")
     Me.DaysWarning = clsShared.cHtml.ExtractInt(XMLRecord, "<DaysWarning>", "</DaysWarning>")

@@ -131,6 +131,7 @@ Module modRMP
             frmSplash.Hide()
             cDelay.DoEvents()
         End If
+        frmSplash.Dispose()
 
         Exit Sub
 

@@ -217,10 +217,12 @@ ErrorHandler:
                 DBExpired.DeleteRecord(IDCode, True)
             End If
 
+            frmEvent.Dispose()
             Return True
         Else
             'User clicked cancel...do nothing
         End If
+        frmEvent.Dispose()
 
         Exit Function
 ErrorHandler:
@@ -244,10 +246,12 @@ ErrorHandler:
             frmEvent.EventData.IDCode = ""
             DBEvents.StoreRecord(frmEvent.EventData, False)
             SaveDatabase()
+            frmEvent.Dispose()
             Return True
         Else
             'User clicked cancel...do nothing
         End If
+        frmEvent.Dispose()
 
         Return NewEvent
 ErrorHandler:

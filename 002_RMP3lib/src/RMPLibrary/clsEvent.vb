@@ -309,7 +309,8 @@ Public Class clsEvent
                         Else
                             NewDueDate = NewDueDate.AddDays(1)
                         End If
-                    Loop Until DoneIt
+                        ' With no day ticked the search ends a week on.
+                    Loop Until DoneIt Or NewDueDate > OnOrAfterThisDate.AddDays(6)
 
 
 
@@ -424,7 +425,7 @@ Public Class clsEvent
         IDCode = clsShared.cHtml.ExtractString(XMLRecord, "<IDCode>", "</IDCode>")
         AlarmSet = clsShared.cHtml.ExtractBool(XMLRecord, "<AlarmSet>", "</AlarmSet>")
         AlarmTime = clsShared.cHtml.ExtractDate(XMLRecord, "<AlarmTime>", "</AlarmTime>")
-        Daynumber = clsShared.cHtml.ExtractInt(XMLRecord, "<Daynumber>", "</Daynumber>")
+        Daynumber = clsShared.cHtml.ExtractInt(XMLRecord, "<DayNumber>", "</DayNumber>")
         DayOfMonth = clsShared.cHtml.ExtractInt(XMLRecord, "<DayOfMonth>", "</DayOfMonth>")
         DayOfWeek = clsShared.cHtml.ExtractInt(XMLRecord, "<DayOfWeek>", "</DayOfWeek>")
         DaysWarning = clsShared.cHtml.ExtractInt(XMLRecord, "<DaysWarning>", "</DaysWarning>")

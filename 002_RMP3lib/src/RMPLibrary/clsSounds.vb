@@ -25,9 +25,10 @@ Friend Class clsSounds
 		
 		' If IDCode not present, add it
 		If AppointID = -1 Then
-			' A new ID is appended straight to the file, while an existing ID is replaced in
-			' FileArray and the whole file is rewritten.
+			' A new ID is appended straight to the file, then FileArray is read again; an
+			' existing ID is replaced in FileArray and the whole file is rewritten.
 			SJVars.clsShared.cFile.AppendToTextFile(EventWavsFilename, IDCode & "," & WavFile, False)
+			Initialise()
 			
 			' If the IDCode is present, change its settings
 		Else
@@ -137,7 +138,7 @@ ErrorHandler:
 		
 		IDCodePresent = -1
 		
-		For Counter = 0 To UBound(FileArray) - 1
+		For Counter = 0 To UBound(FileArray)
 			Dim StringArray() As String
 			
 			StringArray = Split(FileArray(Counter), ",")

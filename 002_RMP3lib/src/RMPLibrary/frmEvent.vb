@@ -123,11 +123,11 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
+        ' Set first: setting the check state can fire chkMakeNoise_CheckStateChanged, which
+        ' rewrites lblWavFile.
+        chkMakeNoise.CheckState = CheckState.Checked
         lblWavFile.Text = SJVars.clsShared.cFileSel.GetFile(SJVars.clsShared.cFile.PathOnly(lblWavFile.Text))
         If lblWavFile.Text = vbNullString Then lblWavFile.Text = DefaultWavFile()
-        ' Setting the check state can fire chkMakeNoise_CheckStateChanged, which rewrites
-        ' lblWavFile.
-        chkMakeNoise.CheckState = CheckState.Checked
         If Not (SJVars.clsShared.cFile.FileExists(lblWavFile.Text)) Then lblWavFile.Text = DefaultWavFile()
 
 ErrHandler_Resume:
@@ -373,8 +373,8 @@ ErrHandler:
             EventData.DueTime = TimeValue(txtTime.Text)
             EventData.MinutesWarning = txtMinutesWarning.Text
             ' The alarm time is the due time minus the warning. Example: 09:10 with a 30-minute
-            ' warning gives 08:40.
-            EventData.AlarmTime = EventData.DueTime.Subtract(New TimeSpan(0, EventData.MinutesWarning, 0))
+            ' warning gives 08:40, and 00:10 gives 23:40 the evening before.
+            EventData.AlarmTime = EventData.DueTime.AddDays(1).Subtract(New TimeSpan(0, EventData.MinutesWarning, 0))
             EventData.AlarmSet = True
         Else
             EventData.AlarmSet = False
@@ -739,9 +739,9 @@ ErrHandler:
         If chkTimed.Checked = False Then
             lblAlarmAdvice.Text = vbNullString
         Else
-            ' OADate arithmetic wraps past midnight. Example: 00:15 with a 30-minute warning gives
-            ' a negative OADate, which formats as 23:45.
-            lblAlarmAdvice.Text = "(Alarm will sound at " & Format(Date.FromOADate(TimeValue(txtTime.Text).ToOADate - TimeSerial(0, Val(txtMinutesWarning.Text), 0).ToOADate), "HH:mm") & ")"
+            ' Counted from a day on, so the alarm wraps past midnight. Example: 00:15 with a
+            ' 30-minute warning gives 23:45.
+            lblAlarmAdvice.Text = "(Alarm will sound at " & Format(Date.FromOADate(1 + TimeValue(txtTime.Text).ToOADate - TimeSerial(0, Val(txtMinutesWarning.Text), 0).ToOADate), "HH:mm") & ")"
         End If
         Exit Sub
 ErrHandler:

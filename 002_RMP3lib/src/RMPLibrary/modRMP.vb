@@ -99,6 +99,7 @@ Module modRMP
             oSplash.Hide()
             Lorbeto.cDelay.DoEvents()
         End If
+        oSplash.Dispose()
 
         Exit Sub
 errorhandler:

@@ -240,6 +240,7 @@ Errorhandler:
 
             EditEvent = True
         End If
+        FormEvent.Dispose()
 
 
         Exit Function
@@ -265,6 +266,7 @@ Errorhandler:
             SaveDatabase()
             AddEvent = True
         End If
+        FormEvent.Dispose()
 
         Exit Function
 Errorhandler:
