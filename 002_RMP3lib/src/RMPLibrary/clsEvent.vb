@@ -224,11 +224,8 @@ Public Class clsEvent
     'calculate next date after today
     Public Sub CalcNextDueDate()
 
-        Dim DateOfInterest As Date
-
         Try
-            DateOfInterest = Now.Date
-            DueDate = CalcDueDate(DateOfInterest)
+            DueDate = CalcDueDate(Now.Date)
         Catch exc As Exception
             clsShared.cLog.AddAction(exc, System.Reflection.MethodBase.GetCurrentMethod)
         End Try
@@ -378,7 +375,6 @@ Public Class clsEvent
     Private Function DayCountDate(ByVal vStartingDate As Date) As Date
 
         Dim ir As Integer
-        Dim VB6Timer As Double = Microsoft.VisualBasic.Timer
         Dim TempDate As Date
         Dim j As Integer
 
@@ -402,11 +398,11 @@ Public Class clsEvent
             Else
                 TempDate = DateSerial(Year(vStartingDate), Month(vStartingDate), 31)
                 Do Until Month(TempDate) = Month(vStartingDate)
-                    TempDate = Date.FromOADate(TempDate.ToOADate - 1)
+                    TempDate = TempDate.AddDays(-1)
                 Loop
 
                 Do Until Weekday(TempDate, FirstDayOfWeek.Sunday) = DayOfWeek
-                    TempDate = Date.FromOADate(TempDate.ToOADate - 1)
+                    TempDate = TempDate.AddDays(-1)
                 Loop
 
                 Return TempDate
@@ -419,7 +415,7 @@ Public Class clsEvent
     End Function
 
     Public Function XMLToData(ByVal XMLRecord As String) As Boolean
-        On Error GoTo e
+        On Error GoTo ErrHandler
 
         XMLToData = False
         IDCode = clsShared.cHtml.ExtractString(XMLRecord, "<IDCode>", "</IDCode>")
@@ -459,14 +455,14 @@ Public Class clsEvent
 
         XMLToData = True
         Exit Function
-e:
+ErrHandler:
         clsShared.cLog.AddAction(Err, System.Reflection.MethodBase.GetCurrentMethod)
         Resume Next
 
     End Function
 
     Public Function DataToXML() As String
-        On Error GoTo e
+        On Error GoTo ErrHandler
 
         Dim sb As New System.Text.StringBuilder
         Dim s As String = ""
@@ -511,7 +507,7 @@ e:
         DataToXML = sb.ToString
 
         Exit Function
-e:
+ErrHandler:
         clsShared.cLog.AddAction(Err, System.Reflection.MethodBase.GetCurrentMethod)
         Resume Next
 

@@ -13,7 +13,7 @@ Class clsReminder
 
     Private Const SWP_NOMOVE As Integer = 2
     Private Const SWP_NOSIZE As Integer = 1
-    Private Const flags As Boolean = True
+    Private Const flags As Integer = SWP_NOMOVE Or SWP_NOSIZE
     Private Const HWND_TOPMOST As Integer = -1
     Private Const HWND_NOTOPMOST As Integer = -2
     Private Res As Integer
@@ -22,11 +22,11 @@ Class clsReminder
     Public Sub UpdateAllEvents()
 
         Dim mEvent As clsEvent
-        Dim vbQ As Boolean
+        Dim MovedToExpired As Boolean
         Dim recalculated As Boolean
         Dim i As Integer
 
-        On Error GoTo e
+        On Error GoTo ErrHandler
 
         If modRMP.DBEvents Is Nothing Then Exit Sub
 
@@ -47,16 +47,16 @@ Class clsReminder
                     'ok...so what do we do if not recurring? Move to Expired
                     mEvent.ExpiredEvent = True
                     modRMP.DBExpired.StoreRecord(mEvent, True)
-                    vbQ = True
+                    MovedToExpired = True
                 End If
             End If
         Next 'mEvent
-        If recalculated Or vbQ Then
+        If recalculated Or MovedToExpired Then
             SaveDatabase()
             modRMP.DBExpired.SaveDB()
         End If
         Exit Sub
-e:
+ErrHandler:
         clsShared.cLog.AddAction(Err, System.Reflection.MethodBase.GetCurrentMethod)
         Resume Next
 
@@ -67,13 +67,11 @@ e:
 
         'Called in Timer to display Today! and Coming Up messages
 
-        Dim mEvent As New clsEvent
-        Dim s As String
+        Dim mEvent As clsEvent
         Dim iDaysLeft As Integer
         Dim FormToday As Boolean
-        Dim Dd As Date
 
-        On Error GoTo e
+        On Error GoTo ErrHandler
 
         'v1.53
         UpdateAllEvents()
@@ -90,8 +88,7 @@ e:
         'now get today's coming up reminders
         For Each mEvent In modRMP.DBEvents.AllEvents
 
-            Dd = mEvent.DueDate
-            iDaysLeft = (Dd.Date - TodaysDate.Date).Days
+            iDaysLeft = (mEvent.DueDate.Date - TodaysDate.Date).Days
 
             If iDaysLeft > 0 And iDaysLeft <= mEvent.DaysWarning Then
                 fReminderComingUp.AddToList(mEvent)
@@ -115,7 +112,6 @@ e:
 
             If mEvent.DueDate.Date = TodaysDate.Date Then
                 If mEvent.ExecFile = False Then 'v1.55 EXECs dealt with in timer according to time
-                    s = mEvent.IDCode
                     fReminderToday.AddToList(mEvent)
                     If mEvent.PlayWav Then
                         fReminderToday.MakeNoise = True
@@ -139,7 +135,7 @@ e:
 
 
         Exit Sub
-e:
+ErrHandler:
         clsShared.cLog.AddAction(Err(), System.Reflection.MethodBase.GetCurrentMethod)
         Resume Next
 
@@ -148,12 +144,12 @@ e:
 
     Public Sub DisplayAlarms(ByRef Events As clsDbXml)
 
-        Dim mEvent As New clsEvent
+        Dim mEvent As clsEvent
         Dim sNow As String
         Dim FormAlarms As Boolean
         Dim RunExecs As New Collection
 
-        On Error GoTo e
+        On Error GoTo ErrHandler
 
         If fReminderTimedAlarm Is Nothing Then fReminderTimedAlarm = New frmReminder
 
@@ -201,7 +197,7 @@ e:
         End If
 
         Exit Sub
-e:
+ErrHandler:
         clsShared.cLog.AddAction(Err(), System.Reflection.MethodBase.GetCurrentMethod)
         Resume Next
 

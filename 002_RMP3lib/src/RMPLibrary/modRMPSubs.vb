@@ -25,10 +25,8 @@ Module modRMPSubs
     '  27/03/2002
     ' ----------------------------------------------------------------------------------------------
     Public Function TodaysDate() As Date
-        Dim retval As Date
         ' The time part is dropped, so comparisons are made against midnight today.
-        retval = Now.Date
-        Return retval
+        Return Now.Date
     End Function
 
     ' ----------------------------------------------------------------------------------------------
@@ -141,7 +139,7 @@ Errorhandler:
     ' Added 10/03
     Public Sub DeleteExpiredEvent(ByVal IDCode As String, ByVal WithSave As Boolean)
         On Error GoTo Errorhandler
-        Dim ThisEvent As New clsEvent
+        Dim ThisEvent As clsEvent
 
         ThisEvent = DBExpired.ReadEvent(IDCode)
         If ThisEvent Is Nothing Then Exit Sub
@@ -158,7 +156,7 @@ Errorhandler:
     ' If pushed then set next due date onwards from today
     Public Sub PushEvent(ByVal IDCode As String, ByVal ExpiredEvent As Boolean)
         On Error GoTo Errorhandler
-        Dim ThisEvent As New clsEvent
+        Dim ThisEvent As clsEvent
 
         If ExpiredEvent Then
             ThisEvent = DBExpired.ReadEvent(IDCode)
