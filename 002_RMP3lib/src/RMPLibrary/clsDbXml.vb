@@ -57,7 +57,7 @@ Friend Class clsDbXml
         If DatabaseChanged() Then LoadDB(vDBName)
 	End Sub
 	
-    Public Sub LoadDB(ByVal vDBName As String, Optional ByVal NoClear As Boolean = False, Optional ByVal ReadOnly_Renamed As Boolean = False)
+    Public Sub LoadDB(ByVal vDBName As String, Optional ByVal NoClear As Boolean = False, Optional ByVal ReadOnlyDB As Boolean = False)
         Dim Strings() As String
         Dim sDBContent As String
         Dim cEvent As clsEvent
@@ -87,7 +87,7 @@ Friend Class clsDbXml
             If InStr(1, Strings(i), "<EVENT>", CompareMethod.Text) > 0 Then
 
                 cEvent = New clsEvent
-                If cEvent.XMLToData((Strings(i))) Then
+                If cEvent.XMLToData(Strings(i)) Then
 
                     ' Events saved without a real owner, as "Single" or blank, are taken over by
                     ' the current user once loaded.
@@ -119,7 +119,7 @@ Friend Class clsDbXml
                             ' user's category index; -1 means no match and the stored index is
                             ' kept.
                             NewCategoryNum = modRMP.Categories.SeekLayerIndex(cEvent.SharedCategoryName)
-                            If NewCategoryNum <> -1 Then
+                            If NewCategoryNum <> NOT_FOUND Then
                                 If cEvent.Category <> NewCategoryNum Then cEvent.Category = NewCategoryNum
                             End If
                         End If
@@ -302,7 +302,7 @@ ErrHandler:
 		On Error GoTo ErrHandler
 		
 		' The file is reloaded first, so unsaved changes in memory are dropped before the wipe.
-		LoadDB((mvarDBFilename))
+		LoadDB(mvarDBFilename)
 		' The loop counts down so removing by index does not skip the next item.
 		For i = AllEvents.Count To 1 Step -1
             cEvent = AllEvents.Item(i)
@@ -405,7 +405,7 @@ ErrHandler:
 
         Dim i As Integer
         Dim Strings() As String
-        Dim OlderDBFilename As String
+        Dim UserDBFilename As String
         Dim sList As String = ""
         cFile.ReadTextFile(ListFile, sList)
         ' The list file holds one owner name per line; blank lines are ignored.
@@ -413,24 +413,24 @@ ErrHandler:
         For i = 0 To UBound(Strings)
             If Trim(Strings(i)) <> "" Then
                 cLog.AddAction("Found shared database " & Strings(i), "", "")
-                OlderDBFilename = cFile.AddSlashIfMissing(cSettings.sGet("SharedDataPath", DataPath)) & "Shared_" & Strings(i) & ".xml"
+                UserDBFilename = cFile.AddSlashIfMissing(cSettings.sGet("SharedDataPath", DataPath)) & "Shared_" & Strings(i) & ".xml"
 
                 ' The current user's own shared file is not merged in, but it becomes the save
                 ' target at the end.
                 If cText.StringsEqual(Trim(Strings(i)), cSettings.sGet("Owner", "Single")) Then
                     cLog.AddAction("Not loading - belongs to current user (" & cSettings.sGet("Owner", "Single") & ")", "", "")
-                ElseIf cFile.FileExists(OlderDBFilename) Then
-                    cLog.AddAction("Loading from " & OlderDBFilename, "", "")
-                    DBFilenames.Add(OlderDBFilename)
+                ElseIf cFile.FileExists(UserDBFilename) Then
+                    cLog.AddAction("Loading from " & UserDBFilename, "", "")
+                    DBFilenames.Add(UserDBFilename)
                     'Store the file date to use in IsChanged tests
-                    DBFileDates.Add(cFile.FileDate(OlderDBFilename), OlderDBFilename)
-                    LoadDB(OlderDBFilename, True, True)
+                    DBFileDates.Add(cFile.FileDate(UserDBFilename), UserDBFilename)
+                    LoadDB(UserDBFilename, True, True)
                 Else
                     ' Missing files are still tracked, with a zero date, so they are caught by
                     ' DatabaseChanged when they turn up.
-                    DBFilenames.Add(OlderDBFilename)
+                    DBFilenames.Add(UserDBFilename)
                     DBFileDates.Add(DateTime.FromOADate(0))
-                    cLog.AddAction(OlderDBFilename & " not found. Setting null refresh date.", "", "")
+                    cLog.AddAction(UserDBFilename & " not found. Setting null refresh date.", "", "")
                 End If
             End If
         Next i

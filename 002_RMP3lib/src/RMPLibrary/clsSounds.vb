@@ -24,7 +24,7 @@ Friend Class clsSounds
 		AppointID = IDCodePresent(IDCode)
 		
 		' If IDCode not present, add it
-		If AppointID = -1 Then
+		If AppointID = NOT_FOUND Then
 			' A new ID is appended straight to the file, then FileArray is read again; an
 			' existing ID is replaced in FileArray and the whole file is rewritten.
 			SJVars.clsShared.cFile.AppendToTextFile(EventWavsFilename, IDCode & "," & WavFile, False)
@@ -49,14 +49,14 @@ ErrorHandler:
 		
 		If Initialised = False Then Initialise()
 		
-		Dim Dummy As Integer
+		Dim EntryIndex As Integer
 		
-		Dummy = IDCodePresent(IDCode)
+		EntryIndex = IDCodePresent(IDCode)
 		
-		If Dummy <> -1 Then
+		If EntryIndex <> NOT_FOUND Then
 			' The entry is blanked rather than removed so the indexes of the other entries stay
 			' the same. A line with no comma is never matched again.
-			FileArray(Dummy) = ""
+			FileArray(EntryIndex) = ""
 			SaveFile()
 		End If
 		
@@ -73,16 +73,16 @@ ErrorHandler:
 		
 		If Initialised = False Then Initialise()
 		
-		Dim Dummy As Integer
+		Dim EntryIndex As Integer
 		Dim StringArray() As String
 		
 		' Set first so that an unknown ID, a line with no comma, or an error all return the
 		' default sound.
 		GetWavName = DefaultWavFile()
 		
-		Dummy = IDCodePresent(IDCode)
-		If Dummy <> -1 Then
-			StringArray = Split(FileArray(Dummy), ",")
+		EntryIndex = IDCodePresent(IDCode)
+		If EntryIndex <> NOT_FOUND Then
+			StringArray = Split(FileArray(EntryIndex), ",")
 			' Only the second field is returned, so "7,chime.wav" gives "chime.wav".
 			If UBound(StringArray) >= 1 Then GetWavName = StringArray(1)
 		End If
@@ -100,13 +100,13 @@ ErrorHandler:
 		
 		' Set before loading, so a load that fails is not tried again.
 		Initialised = True
-		Dim EXISTENTSTRING As String = ""
+		Dim FileContent As String = ""
 		
 		'Get name of data file
 		Datafilename = EventWavsFilename()
-		SJVars.clsShared.cFile.LoadTextFile(Datafilename, EXISTENTSTRING, False)
+		SJVars.clsShared.cFile.LoadTextFile(Datafilename, FileContent, False)
 		
-		FileArray = Split(EXISTENTSTRING, vbCrLf)
+		FileArray = Split(FileContent, vbCrLf)
 		
 		Exit Sub
 		
@@ -136,7 +136,7 @@ ErrorHandler:
 		
 		If Initialised = False Then Initialise()
 		
-		IDCodePresent = -1
+		IDCodePresent = NOT_FOUND
 		
 		For Counter = 0 To UBound(FileArray)
 			Dim StringArray() As String
