@@ -55,7 +55,6 @@ Friend Class frmEvent
             lblWavFile.Text = vbNullString
         End If
 
-ErrHandler_Resume:
         Exit Sub
 
 ErrHandler:
@@ -110,7 +109,6 @@ ErrHandler:
         lblExecFile.Text = SJVars.clsShared.cFileSel.GetFile(SJVars.clsShared.cFile.PathOnly(lblExecFile.Text))
 
 
-ErrHandler_Resume:
         Exit Sub
 
 ErrHandler:
@@ -130,7 +128,6 @@ ErrHandler:
         If lblWavFile.Text = vbNullString Then lblWavFile.Text = DefaultWavFile()
         If Not (SJVars.clsShared.cFile.FileExists(lblWavFile.Text)) Then lblWavFile.Text = DefaultWavFile()
 
-ErrHandler_Resume:
         Exit Sub
 
 ErrHandler:
@@ -221,7 +218,7 @@ ErrHandler:
         lstMonths.Items.Add("December")
         lstMonths.SelectedIndex = 0
 
-        For I = 1 To 20
+        For I = FirstCat To LastCat
             cmbCategories.Items.Add(Categories(I))
         Next
         ' Index 1 selects Categories(2). Saved categories are SelectedIndex + 1, which lines up
@@ -414,7 +411,6 @@ ErrHandler:
         EventData.StartDate = Now
         EventData.Category = cmbCategories.SelectedIndex + 1
 
-ErrHandler_Resume:
 
         Select Case EventData.RecurrenceType
 
@@ -663,7 +659,6 @@ ErrHandler:
 
         End If
 
-ErrHandler_Resume:
         Exit Sub
 
 ErrHandler:
@@ -683,16 +678,16 @@ ErrHandler:
         Try
             ' Before the first pick, the label holds a date format pattern or "dd/MM/yyyy" rather
             ' than a date, so the picker starts at today.
-            If IsDate(eventSender.text) = False Then
+            If IsDate(senderLabel.Text) = False Then
                 tmpDate = Now.Date
             Else
-                tmpDate = DateValue(eventSender.Text)
+                tmpDate = DateValue(senderLabel.Text)
             End If
 
-            Dim strNewDate As Date = SJVars.clsShared.cGetDate.GetDate("Enter start date for this event", tmpDate)
+            Dim NewDate As Date = SJVars.clsShared.cGetDate.GetDate("Enter start date for this event", tmpDate)
 
-            If strNewDate <> Nothing Then
-                senderLabel.Text = SJVars.clsShared.cDateSubs.ShortFormatDate(strNewDate)
+            If NewDate <> Nothing Then
+                senderLabel.Text = SJVars.clsShared.cDateSubs.ShortFormatDate(NewDate)
             End If
 
         Catch ex As Exception

@@ -199,13 +199,11 @@ Err_frmOptions_Load:
     End Sub
 
     Private Sub frmOptions_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim Cancel As Boolean = eventArgs.Cancel, UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         ' Closing from the title bar counts as cancelling. Save and Cancel set DialogResult before
         ' they hide the form, since Mono ends their dialog with UserClosing too.
-        If UnloadMode = System.Windows.Forms.CloseReason.UserClosing And DialogResult = DialogResult.None Then
+        If eventArgs.CloseReason = System.Windows.Forms.CloseReason.UserClosing And DialogResult = DialogResult.None Then
             Abort = True
         End If
-        eventArgs.Cancel = Cancel
     End Sub
 
     Private Sub optNetworked_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optNetworked.CheckedChanged
@@ -232,10 +230,10 @@ Err_frmOptions_Load:
 
     Private Sub ReadSharedIni()
         On Error GoTo Err_ReadSharedIni
-        Dim strFile As String = "", strIniFile As String
+        Dim strUserList As String = "", strIniFile As String
         strIniFile = BuildSharedIni()
-        cFile.ReadTextFile(strIniFile, strFile)
-        modRMPSubs.FillUserList(strFile, lstUsers, True)
+        cFile.ReadTextFile(strIniFile, strUserList)
+        modRMPSubs.FillUserList(strUserList, lstUsers, True)
         System.Windows.Forms.Application.DoEvents()
         Exit Sub
 Err_ReadSharedIni:
@@ -247,9 +245,7 @@ Err_ReadSharedIni:
     ''' The shared file sits directly in the shared folder and is named RMPShared.ini.
     ''' </summary>
     Private Function BuildSharedIni() As String
-        Dim strFile As String
-        strFile = cFile.AddSlashIfMissing(txtSharedDBPath.Text) & "RMPShared.ini"
-        Return strFile
+        Return cFile.AddSlashIfMissing(txtSharedDBPath.Text) & "RMPShared.ini"
     End Function
 
     Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click

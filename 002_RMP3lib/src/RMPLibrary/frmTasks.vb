@@ -31,7 +31,7 @@ Friend Class frmTasks
 
         Dim TasksFile As String
         Dim i As Integer
-        Dim tmp As String
+        Dim TaskLine As String
 
         TasksFile = System.IO.Path.Combine(cSettings.sGet("Datapath", DataPath), "tasklist.xml")
 
@@ -43,8 +43,8 @@ Friend Class frmTasks
         cFile.AppendToTextFile(TasksFile, vbTab & "<TASK>", False)
 
         For i = 0 To lst_tasks.Items.Count - 1
-            tmp = vbTab & vbTab & "<DETAILS>" & lst_tasks.Items.Item(i).ToString & "</DETAILS>"
-            cFile.AppendToTextFile(TasksFile, tmp, False)
+            TaskLine = vbTab & vbTab & "<DETAILS>" & lst_tasks.Items.Item(i).ToString & "</DETAILS>"
+            cFile.AppendToTextFile(TasksFile, TaskLine, False)
         Next
 
         cFile.AppendToTextFile(TasksFile, vbTab & "</TASK>", False)
@@ -63,14 +63,14 @@ ErrNextModule:
     End Sub
 
     Private Sub cmd_add_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmd_add.Click
-        Dim itmp As String
+        Dim NewTask As String
 
         Try
-            itmp = InputBox("Enter a to-do item:", "Enter a task")
+            NewTask = InputBox("Enter a to-do item:", "Enter a task")
             ' Cancel returns an empty string, so Cancel and blank input add nothing; accepted text
             ' is stored untrimmed.
-            If itmp.Trim <> "" Then
-                lst_tasks.Items.Add(itmp)
+            If NewTask.Trim <> "" Then
+                lst_tasks.Items.Add(NewTask)
                 SaveTasks()
             End If
         Catch ex As Exception
@@ -82,7 +82,7 @@ ErrNextModule:
 
     Private Sub cmd_change_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmd_change.Click
         On Error GoTo ErrNextModule
-        Dim ditmp As String
+        Dim ChangedTask As String
 
         If lst_tasks.SelectedIndex = -1 Then
             MsgBox("Please select a task first")
@@ -91,13 +91,13 @@ ErrNextModule:
 
         ' Prefilled with the selected text; only an empty reply, which Cancel also gives, leaves
         ' the task unchanged.
-        ditmp = InputBox("", "Change Task", lst_tasks.Text)
+        ChangedTask = InputBox("", "Change Task", lst_tasks.Text)
 
-        If ditmp <> "" Then
+        If ChangedTask <> "" Then
             ' Removed and re-added, not edited in place, so the Sorted list moves the task to its
             ' new alphabetical position.
             lst_tasks.Items.RemoveAt(lst_tasks.SelectedIndex)
-            lst_tasks.Items.Add(ditmp)
+            lst_tasks.Items.Add(ChangedTask)
             SaveTasks()
         End If
 ErrNextModule:
@@ -133,7 +133,7 @@ ErrNextModule:
 
     Private Sub cmd_print_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmd_print.Click
         On Error GoTo ErrNextModule
-        Dim sTmp As New System.Text.StringBuilder
+        Dim sPrintout As New System.Text.StringBuilder
         Dim i As Integer
 
         ' Only a stored printer name overrides the dialog's default printer.
@@ -147,17 +147,17 @@ ErrNextModule:
 
                 cSettings.sSet("TaskPrinter", .PrinterSettings.PrinterName)
 
-                sTmp.Append(vbCrLf)
-                sTmp.Append("Printed " & Now())
-                sTmp.Append(vbCrLf)
-                sTmp.Append(vbCrLf)
+                sPrintout.Append(vbCrLf)
+                sPrintout.Append("Printed " & Now())
+                sPrintout.Append(vbCrLf)
+                sPrintout.Append(vbCrLf)
 
                 For i = 0 To lst_tasks.Items.Count - 1
                     ' Numbered from 1 in sorted order, so the first line reads like "1) Buy milk".
-                    sTmp.Append(Format((i + 1), "") & ") " & lst_tasks.Items.Item(i).ToString & vbCrLf)
+                    sPrintout.Append((i + 1) & ") " & lst_tasks.Items.Item(i).ToString & vbCrLf)
                 Next
 
-                cPrinting.PrintText(PrintDocument1, sTmp.ToString)
+                cPrinting.PrintText(PrintDocument1, sPrintout.ToString)
 
                 cSubs.NormalMouse()
 
@@ -198,12 +198,12 @@ ErrNextModule:
 
         On Error GoTo ErrNextModule
 
-        Dim aFiles() As String
+        Dim aTasks() As String
         Dim i As Integer
         Dim infile As Integer
         Dim TaskFile As String
         Dim TasksFileXML As String
-        Dim ItmTmp As String = ""
+        Dim sText As String = ""
 
         ' Cleared first so repeated loads, such as through TaskCount, do not duplicate items.
         lst_tasks.Items.Clear()
@@ -217,8 +217,8 @@ ErrNextModule:
             infile = FreeFile()
             FileOpen(infile, TaskFile, OpenMode.Input)
             Do While Not EOF(infile)
-                ItmTmp = LineInput(infile)
-                lst_tasks.Items.Add(ItmTmp)
+                sText = LineInput(infile)
+                lst_tasks.Items.Add(sText)
             Loop
             FileClose(infile)
             If lst_tasks.Items.Count > 0 Then lst_tasks.SelectedIndex = 0
@@ -226,15 +226,15 @@ ErrNextModule:
             cFile.EraseFile(TaskFile)
             SaveTasks()
         Else
-            cFile.ReadTextFile(TasksFileXML, ItmTmp)
-            ReDim aFiles(1)
+            cFile.ReadTextFile(TasksFileXML, sText)
+            ReDim aTasks(1)
 
-            cHtml.ExtractXMLArray(ItmTmp, "<TASK>", "</TASK>", "</DETAILS>", aFiles)
+            cHtml.ExtractXMLArray(sText, "<TASK>", "</TASK>", "</DETAILS>", aTasks)
 
-            For i = 0 To UBound(aFiles)
+            For i = 0 To UBound(aTasks)
                 ' Pieces without an opening DETAILS tag, matched case-insensitively, are skipped.
-                If InStr(1, aFiles(i), "<DETAILS>", CompareMethod.Text) > 0 Then
-                    lst_tasks.Items.Add(cHtml.ExtractBetweenTags(aFiles(i), "<DETAILS>", "</DETAILS>"))
+                If InStr(1, aTasks(i), "<DETAILS>", CompareMethod.Text) > 0 Then
+                    lst_tasks.Items.Add(cHtml.ExtractBetweenTags(aTasks(i), "<DETAILS>", "</DETAILS>"))
                 End If
             Next
         End If

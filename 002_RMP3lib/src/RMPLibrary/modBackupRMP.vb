@@ -54,13 +54,13 @@ ErrNextModule:
     ''' are not caught here.
     ''' </summary>
     Public Function RestoreData(ByVal FromFolder As String, ByVal ToFolder As String) As Boolean
-        Dim clsBack As New Lorbeto.clsBackup(cLog)
+        Dim cBackup As New Lorbeto.clsBackup(cLog)
         Dim sZipFile As String
         Dim bSuccess As Boolean
         Dim sAutoBackPath As String
-        Dim impCalLogZip As SJZip.clsUnZip
+        Dim zipRestore As SJZip.clsUnZip
 
-        sZipFile = clsBack.GetRestoreFilename(FromFolder)
+        sZipFile = cBackup.GetRestoreFilename(FromFolder)
 
         If sZipFile <> "" Then
 
@@ -73,13 +73,13 @@ ErrNextModule:
 
             If bSuccess = True Then
 
-                impCalLogZip = New SJZip.clsUnZip(sZipFile)
+                zipRestore = New SJZip.clsUnZip(sZipFile)
 
                 ' Only the two database files are unpacked; the task list and log in the zip are
                 ' not restored. Success rests on the events file: a backup made before any event
                 ' expired holds no expired file.
-                bSuccess = impCalLogZip.UnPack(cFile.FileOnly(DBEvents.DBFilename), ToFolder)
-                impCalLogZip.UnPack(cFile.FileOnly(DBExpired.DBFilename), ToFolder)
+                bSuccess = zipRestore.UnPack(cFile.FileOnly(DBEvents.DBFilename), ToFolder)
+                zipRestore.UnPack(cFile.FileOnly(DBExpired.DBFilename), ToFolder)
 
                 If bSuccess = True Then
                     DBEvents.Clear()
