@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Jobs 15 and 16 of the program itself, RMP3.frmStartup.</summary>
+''' <summary>The update check and exit of the program itself, RMP3.frmStartup.</summary>
 Public Class ProgramTests
     Inherits DialogTest
 

@@ -82,7 +82,7 @@ Friend Module TestSupport
 
     ''' <summary>
     ''' Closes a dialog or message box (keeping its text in Messages) that no answer took within
-    ''' two seconds, so that a broken job fails its test instead of hanging the run.
+    ''' two seconds, so that a broken feature fails its test instead of hanging the run.
     ''' </summary>
     Public Function StartWatchdog() As Timer
         Dim Seen As New Dictionary(Of Form, Date)

@@ -4,7 +4,7 @@ Imports SJVars.clsShared
 Namespace RMPLibrary
 ''' <summary>
 ''' The main window: lists the current, expired and other users' shared events, and offers the
-''' jobs on its toolbar. Closing it only hides it; the tray icon brings it back.
+''' commands on its toolbar. Closing it only hides it; the tray icon brings it back.
 ''' </summary>
 Friend Class frmMain
 

@@ -1,8 +1,8 @@
 Imports System.IO.Compression
 Imports System.Drawing.Printing
 
-''' <summary>Jobs 9 to 14: alarms, to-do list, printing, options, sharing, backups.</summary>
-Public Class ToolJobsTests
+''' <summary>Alarms, to-do list, printing, options, sharing, backups.</summary>
+Public Class ToolTests
     Inherits DialogTest
 
     Private Shared Function TasksWindow() As frmTasks

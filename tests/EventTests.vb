@@ -1,8 +1,8 @@
 Imports System.IO.Compression
 Imports System.Reflection
 
-''' <summary>Jobs 1 to 8 of shared/JOBS.md, driven through the main window and the real dialogs.</summary>
-Public Class EventJobsTests
+''' <summary>Start, the main window, events and their reminders, driven through the main window and the real dialogs.</summary>
+Public Class EventTests
     Inherits DialogTest
 
     <Fact>
